@@ -32,6 +32,14 @@ Partial Public Class SplashForm
         ' Required for Windows Form Designer support
         '
         InitializeComponent()
+
+        bmpSplash = New Bitmap(GetType(SplashForm), "Splash.png")
+        splashSrc = New Rectangle(0, 0, bmpSplash.Width, bmpSplash.Height)
+        g = Me.CreateGraphics()
+        splashRegion = Me.ClientRectangle
+
+        timerInterval_ms = 100
+        splashTimer = New Threading.Timer(AddressOf Draw, Nothing, timerInterval_ms, timerInterval_ms)
     End Sub
 
     ''' <summary>
