@@ -5,10 +5,10 @@ Module Program
     ''' </summary>
     Sub Main()
         Dim splash As New SplashForm()
-        Dim splashTimer As New Timer()
-        splashTimer.Interval = 3000
-        AddHandler splashTimer.Tick, AddressOf splash.KillMe
-        splashTimer.Start()
+        Dim closeTimer As New Timer()
+        closeTimer.Interval = 3000
+        AddHandler closeTimer.Tick, AddressOf splash.KillMe
+        closeTimer.Start()
         Application.Run(splash)
     End Sub
 
