@@ -62,8 +62,7 @@ Partial Public Class SplashForm
     End Sub
 
     Protected Overloads Sub Draw(ByVal bFullImage As Boolean, ByVal bUpdateAnim As Boolean)
-        If g Is Nothing Then
-        Else
+        If g IsNot Nothing Then
             SyncLock Me
                 If bFullImage Then g.DrawImage(bmpSplash, splashRegion, splashSrc, GraphicsUnit.Pixel)
             End SyncLock
